@@ -144,6 +144,59 @@ Public Class Form1
 
     End Sub
     '
+    ' Request Clock Time & Date from CalroTo Unit
+    '
+    Private Sub req_time()
+        If CommsValid = 0 Then Exit Sub
+        '-----------------------------------------------------------------------------------------
+        On Error GoTo WARNING_MESSAGE
+        '
+        ' Set busy flag for main Timer_1 set
+        '
+        busy = 1
+        '
+        ' Send request for Clock Time & Date
+        '
+        cmd = Chr(2) + "T"
+        Call PC_APPEND_CHK()
+
+        SerialPort1.DiscardInBuffer()
+        SerialPort1.DiscardOutBuffer()
+        SerialPort1.Write(cmd)                                  ' Output command string
+
+        resp = SerialPort1.ReadLine()                           ' Read response from CalroTo Unit
+
+        If resp(1) <> "T" Then
+            GoTo WARNING_MESSAGE
+        End If
+
+        ' The clock value is HHMMSSDDMMYY, shown as HH:MM:SS and DD/MM/YY.
+        resp = resp.Substring(2, resp.Length - 5)
+        Unit_time.Text = resp.Substring(0, 2) & ":" & resp.Substring(2, 2) & ":" & resp.Substring(4, 2)
+        Unit_date.Text = resp.Substring(6, 2) & "/" & resp.Substring(8, 2) & "/" & resp.Substring(10, 2)
+
+        busy = 0                                                ' Reset busy flag for Timer1-set
+        On Error Resume Next
+        Exit Sub                                                ' Successful so exit this sub routine
+
+WARNING_MESSAGE:
+        On Error Resume Next
+
+        Cursor = Cursors.Arrow                                  ' Reset cursor to arrow
+
+        WarningBox.Text = "Communications Error!"
+        WarningBox.Label1.Text = "There was a problem with the data transfer" & vbCrLf & _
+            vbCrLf & "Please try again"
+        Connect_Button.Text = "Connect"                         ' Reset Disconnect Button Text
+        SerialPort1.Close()                                     ' Close communications to CalroTo
+        CommsValid = 0                                          ' Indicates a comms error
+        busy = 0                                                ' Reset busy flag for Timer1-set
+
+        Beep()
+        WarningBox.ShowDialog()                                 ' Display comms error warning
+
+    End Sub
+    '
     ' Request Email Account Settings from CalroTo Unit
     '
     Private Sub req_acc()
@@ -611,6 +664,63 @@ WARNING_MESSAGE:
 
     End Sub
     '
+    ' Find the CalroTo Unit on a Serial Port & Read its Settings
+    '
+    Private Sub setup_comms()
+        ' A port that does not open or answer is closed and skipped without a dialog.
+        On Error Resume Next
+        Cursor = Cursors.WaitCursor                             ' Update status of cursor
+        CommsValid = 0
+        ' Without a read timeout ReadLine would wait forever on a silent port.
+        SerialPort1.ReadTimeout = SerialPort1.WriteTimeout
+        '
+        ' Try each serial port in turn until one answers a clock request from the CalroTo unit
+        '
+        For Each PortName As String In System.IO.Ports.SerialPort.GetPortNames()
+            SerialPort1.Close()
+            Err.Clear()
+            resp = ""
+            SerialPort1.PortName = PortName
+            SerialPort1.Open()
+
+            cmd = Chr(2) + "T"
+            Call PC_APPEND_CHK()
+
+            SerialPort1.DiscardInBuffer()
+            SerialPort1.DiscardOutBuffer()
+            SerialPort1.Write(cmd)                              ' Output command string
+
+            resp = SerialPort1.ReadLine()                       ' Read response from CalroTo Unit
+
+            If Err.Number = 0 And resp.StartsWith(Chr(2) + "T") Then
+                CommsValid = 1                                  ' CalroTo unit found on this port
+                Exit For
+            End If
+        Next
+
+        Cursor = Cursors.Arrow                                  ' Reset cursor to arrow
+
+        If CommsValid = 0 Then
+            SerialPort1.Close()                                 ' No CalroTo unit so close the port
+
+            WarningBox.Text = "CalroTo Not Found"
+            WarningBox.Label1.Text = "The CalroTo unit did not answer on any serial port" & vbCrLf & _
+                vbCrLf & "Please check the serial cable and that the unit" & vbCrLf & _
+                "is in PC mode (green LED flashing)"
+            Beep()
+            WarningBox.ShowDialog()                             ' Display unit not found warning
+            Exit Sub
+        End If
+        '
+        ' Read all the CalroTo unit holds into the CalroTo Unit Settings column
+        '
+        req_time()
+        req_acc()
+        req_point()
+        req_mail()
+        req_sms()
+    End Sub
+    '
     ' Clear the Unit Value Text Boxes
     Private Sub clear_all_boxes()
 
@@ -812,6 +922,82 @@ WARNING_MESSAGE:
         File_Open_Error.ShowDialog()                            ' Display file error warning
 
         busy = 0                                                ' Reset busy flag
+    End Sub
+    '
+    ' CalroTo Clock Button Control
+    ' Send the User Settings time & date to CalroTo PC via Serial RS232
+    '
+    Private Sub Clock_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If CommsValid = 0 Then Exit Sub
+        '-----------------------------------------------------------------------------------------
+        busy = 1
+
+        On Error Resume Next
+        ' The date comes from DateTimePicker1 and the time of day from RTC (PC clock plus
+        ' TimeOffset), sent as t + HHMMSSDDMMYY.
+        d = DateTimePicker1.Value                               ' User date setting
+        t = RTC.Value                                           ' User time setting
+        dt = d.Date + t.TimeOfDay
+
+        hours = dt.Hour
+        minutes = dt.Minute
+        seconds = dt.Second
+        day = dt.Day
+        month = dt.Month
+        year = dt.Year Mod 100
+
+        H1 = hours \ 10
+        H2 = hours Mod 10
+        M1 = minutes \ 10
+        M2 = minutes Mod 10
+        S1 = seconds \ 10
+        S2 = seconds Mod 10
+        DD1 = day \ 10
+        DD2 = day Mod 10
+        MM1 = month \ 10
+        MM2 = month Mod 10
+        Y1 = year \ 10
+        Y2 = year Mod 10
+
+        cmd = Chr(2) + "t" & H1 & H2 & M1 & M2 & S1 & S2 & DD1 & DD2 & MM1 & MM2 & Y1 & Y2   ' Setup Command String
+        Call PC_APPEND_CHK()
+        On Error GoTo WARNING_MESSAGE
+
+        SerialPort1.DiscardInBuffer()
+        SerialPort1.DiscardOutBuffer()
+        SerialPort1.Write(cmd)                                  ' Output command string
+
+        resp = SerialPort1.ReadLine()                           ' Read response from CalroTo Unit
+
+        If resp(1) <> "T" Then
+            GoTo WARNING_MESSAGE
+        End If
+
+        ' The reply holds the unit's new clock as HHMMSSDDMMYY.
+        resp = resp.Substring(2, resp.Length - 5)
+        Unit_time.Text = resp.Substring(0, 2) & ":" & resp.Substring(2, 2) & ":" & resp.Substring(4, 2)
+        Unit_date.Text = resp.Substring(6, 2) & "/" & resp.Substring(8, 2) & "/" & resp.Substring(10, 2)
+
+        busy = 0
+        On Error Resume Next
+        Exit Sub
+
+WARNING_MESSAGE:
+
+        On Error Resume Next
+        Cursor = Cursors.Arrow                                  ' Reset cursor to arrow
+
+        WarningBox.Text = "Communications Error!"
+        WarningBox.Label1.Text = "There was a problem with the data transfer" & vbCrLf & _
+            vbCrLf & "Please try again"
+        Connect_Button.Text = "Connect"                         ' Reset Disconnect Button Text
+        SerialPort1.Close()                                     ' Close communications to CalroTo
+        CommsValid = 0                                          ' Indicates a comms error
+        busy = 0                                                ' Reset busy flag for Timer1-set
+
+        Beep()
+        WarningBox.ShowDialog()                                 ' Display comms error warning
+
     End Sub
     '
     ' CalroTo Email Account Button Control

@@ -1,0 +1,9 @@
+Public Class File_Open_Error
+    '
+    ' File error dialog: shown when a file cannot be opened, read or written
+    '
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+End Class

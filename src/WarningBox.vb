@@ -1,0 +1,9 @@
+Public Class WarningBox
+    '
+    ' Warning dialog: Form1 sets its title and Label1 before ShowDialog
+    '
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+End Class
