@@ -1,0 +1,208 @@
+Imports BraveVik
+
+' The jobs of Form1 that talk to the CalroTo unit, run against its stand-in through stubs/with-unit
+' (./check sets that up and names the stand-in's log and unplugged files in the environment).
+Public Class UnitTests
+    Private form As Form1
+    Private ReadOnly Unplugged As String = Environment.GetEnvironmentVariable("CALROTO_UNPLUGGED")
+
+    <SetUp>
+    Public Sub Open()
+        ' Connect scans the serial ports: /dev/ttyS0 must be the stand-in's end, never the console.
+        Assert.That(IO.File.ReadAllText("/proc/self/mountinfo"), Does.Contain(" /dev/ttyS0 "), "run through stubs/with-unit")
+        form = New Form1()
+        form.Show()
+    End Sub
+
+    <TearDown>
+    Public Sub Close()
+        IO.File.Delete(Unplugged)
+        form.Dispose()
+    End Sub
+
+    Private Sub Connect()
+        Assert.That(Press(form.Connect_Button, AddressOf Ok), [Is].EqualTo({"CalroTo Connection Advice"}))
+        Assert.That(form.Connect_Button.Text, [Is].EqualTo("Disconnect"))
+    End Sub
+
+    Private Function UnitButtons() As Control()
+        Return {form.Download_Button, form.DownloadLog_Button, form.Unit_Box, form.Clock_Button, form.EmailAC_Button,
+                form.Access_point_button, form.emailBook_button, form.SMSBook_button}
+    End Function
+
+    Private Function Unique(name As String) As String
+        Return name & Guid.NewGuid().ToString("N").Substring(0, 8)
+    End Function
+
+    <Test>
+    Public Sub ConnectReadsAllTheUnitHolds()
+        Connect()
+        form.Setup_Server.Text = Unique("smtp.")
+        form.Access_Point_name.Text = Unique("apn.")
+        form.NumericUpDown1.Value = 15
+        form.MailBook.Text = Unique("last@")
+        form.NumericUpDown2.Value = 50
+        form.PhoneBook.Text = Unique("+44")
+        Press(form.EmailAC_Button)
+        Press(form.Access_point_button)
+        Press(form.emailBook_button)
+        Press(form.SMSBook_button)
+        Press(form.Connect_Button)
+
+        Connect()
+
+        Assert.That(UnitButtons().All(Function(c) c.Enabled), [Is].True)
+        Assert.That(form.Unit_Server.Text, [Is].EqualTo(form.Setup_Server.Text))
+        Assert.That(form.unit_access_point_name.Text, [Is].EqualTo(form.Access_Point_name.Text))
+        Assert.That(form.Unit_time.Text, Does.Match("^\d\d:\d\d:\d\d$"))
+        Assert.That(form.Unit_date.Text, Does.Match("^\d\d/\d\d/\d\d$"))
+        form.NumericUpDown3.Value = 15
+        Assert.That(form.UnitMailBook.Text, [Is].EqualTo(form.MailBook.Text))
+        form.NumericUpDown4.Value = 50
+        Assert.That(form.UnitPhoneBook.Text, [Is].EqualTo(form.PhoneBook.Text))
+    End Sub
+
+    <Test>
+    Public Sub UnitClockIsPolledEachTick()
+        Connect()
+        Dim first = form.Unit_time.Text
+
+        Assert.That(Pump(3, Function() form.Unit_time.Text <> first), [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub DisconnectClearsUnitColumnAndDisablesUnitButtons()
+        Connect()
+        form.Setup_Name.Text = Unique("user")
+        Press(form.EmailAC_Button)
+        Assert.That(form.Unit_Name.Text, [Is].EqualTo(form.Setup_Name.Text))
+
+        Assert.That(Press(form.Connect_Button), [Is].Empty)
+
+        Assert.That(form.Connect_Button.Text, [Is].EqualTo("Connect"))
+        Assert.That(form.Unit_Name.Text, [Is].Empty)
+        Assert.That(UnitButtons().Any(Function(c) c.Enabled), [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub UpdateClockSetsTheUnitClock()
+        Connect()
+        form.DateTimePicker1.Value = New DateTime(2031, 3, 4, 5, 6, 7)
+        form.RTC.Value = New DateTime(2031, 3, 4, 5, 6, 7)
+
+        Assert.That(Press(form.Clock_Button), [Is].Empty)
+
+        Assert.That(form.Unit_time.Text, [Is].EqualTo("05:06:07"))
+        Assert.That(form.Unit_date.Text, [Is].EqualTo("04/03/31"))
+    End Sub
+
+    <Test>
+    Public Sub UpdateEmailAccountSendsAllFiveValues()
+        Connect()
+        Dim boxes = {form.Setup_Source_Mail, form.Setup_Server, form.Setup_Port, form.Setup_Name, form.Setup_Password}
+        For Each box In boxes
+            box.Text = Unique(box.Name)
+        Next
+
+        Assert.That(Press(form.EmailAC_Button), [Is].Empty)
+
+        Dim unit = {form.Unit_Source_Mail, form.Unit_Server, form.Unit_Port, form.Unit_Name, form.Unit_Password}
+        Assert.That(unit.Select(Function(box) box.Text), [Is].EqualTo(boxes.Select(Function(box) box.Text)))
+    End Sub
+
+    <Test>
+    Public Sub UpdateAccessPointSendsAllThreeValues()
+        Connect()
+        Dim boxes = {form.Access_Point_name, form.setup_point_name, form.setup_point_password}
+        For Each box In boxes
+            box.Text = Unique(box.Name)
+        Next
+
+        Assert.That(Press(form.Access_point_button), [Is].Empty)
+
+        Dim unit = {form.unit_access_point_name, form.unit_point_name, form.Unit_point_password}
+        Assert.That(unit.Select(Function(box) box.Text), [Is].EqualTo(boxes.Select(Function(box) box.Text)))
+    End Sub
+
+    <Test>
+    Public Sub UpdateMailBookSendsAllFifteenEntries()
+        Connect()
+        Dim entries = Enumerable.Range(1, 15).Select(Function(i) Unique("m" & i & "@")).ToList()
+        For i = 1 To 15
+            form.NumericUpDown1.Value = i
+            form.MailBook.Text = entries(i - 1)
+        Next
+
+        Assert.That(Press(form.emailBook_button), [Is].Empty)
+
+        For i = 1 To 15
+            form.NumericUpDown3.Value = i
+            Assert.That(form.UnitMailBook.Text, [Is].EqualTo(entries(i - 1)))
+        Next
+    End Sub
+
+    <Test>
+    Public Sub UpdateSmsBookSendsAllFiftyEntries()
+        Connect()
+        Dim entries = Enumerable.Range(1, 50).Select(Function(i) Unique("+44" & i & "-")).ToList()
+        For i = 1 To 50
+            form.NumericUpDown2.Value = i
+            form.PhoneBook.Text = entries(i - 1)
+        Next
+
+        Assert.That(Press(form.SMSBook_button), [Is].Empty)
+
+        For i = 1 To 50
+            form.NumericUpDown4.Value = i
+            Assert.That(form.UnitPhoneBook.Text, [Is].EqualTo(entries(i - 1)))
+        Next
+    End Sub
+
+    ' Writes lines into the stand-in's log file, downloads it with the button and returns both.
+    Private Function Download(button As Button, logVariable As String) As String()
+        Dim lines = {Unique("12:00 sensor "), Unique("12:05 sensor "), Unique("12:10 sensor ")}
+        IO.File.WriteAllLines(Environment.GetEnvironmentVariable(logVariable), lines)
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Unique("log") & ".txt")
+        Connect()
+
+        Assert.That(Press(button, FileName(path)).Count, [Is].EqualTo(1))
+
+        Return {String.Concat(lines.Select(Function(line) line & vbLf)), IO.File.ReadAllText(path)}
+    End Function
+
+    <Test>
+    Public Sub DownloadDataLogSavesTheUnitsLogLines()
+        Dim expectedAndSaved = Download(form.Download_Button, "CALROTO_DATA_LOG")
+        Assert.That(expectedAndSaved(1), [Is].EqualTo(expectedAndSaved(0)))
+    End Sub
+
+    <Test>
+    Public Sub DownloadAlertsLogSavesTheUnitsAlertLines()
+        Dim expectedAndSaved = Download(form.DownloadLog_Button, "CALROTO_ALERTS_LOG")
+        Assert.That(expectedAndSaved(1), [Is].EqualTo(expectedAndSaved(0)))
+    End Sub
+
+    <Test>
+    Public Sub ConnectWithUnitUnpluggedSaysNotFound()
+        IO.File.WriteAllText(Unplugged, "")
+
+        Dim titles = Press(form.Connect_Button, AddressOf Ok, AddressOf Ok)
+
+        Assert.That(titles, [Is].EqualTo({"CalroTo Connection Advice", "CalroTo Not Found"}))
+        Assert.That(form.Connect_Button.Text, [Is].EqualTo("Connect"))
+        Assert.That(UnitButtons().Any(Function(c) c.Enabled), [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub UnitUnpluggedWhileConnectedGivesCommsErrorThenReset()
+        Connect()
+        IO.File.WriteAllText(Unplugged, "")
+
+        Dim titles = Answering(Sub() Pump(6, Function() form.Connect_Button.Text = "Connect"), AddressOf Ok)
+
+        Assert.That(titles, [Is].EqualTo({"Communications Error!"}))
+        Assert.That(Pump(3, Function() Not form.Clock_Button.Enabled), [Is].True)
+        Assert.That(UnitButtons().Any(Function(c) c.Enabled), [Is].False)
+        Assert.That(form.Unit_Source_Mail.Text, [Is].Empty)
+    End Sub
+End Class
