@@ -73,6 +73,7 @@ Public Class Form1Tests
             Assert.That(other.PhoneBook.Text, [Is].EqualTo("+4477009000" & i.ToString("00")))
         Next
         other.Dispose()
+        IO.File.Delete(path)
     End Sub
 
     <Test>

@@ -167,7 +167,9 @@ Public Class UnitTests
 
         Assert.That(Press(button, FileName(path)).Count, [Is].EqualTo(1))
 
-        Return {String.Concat(lines.Select(Function(line) line & vbLf)), IO.File.ReadAllText(path)}
+        Dim saved = IO.File.ReadAllText(path)
+        IO.File.Delete(path)
+        Return {String.Concat(lines.Select(Function(line) line & vbLf)), saved}
     End Function
 
     <Test>
@@ -180,6 +182,18 @@ Public Class UnitTests
     Public Sub DownloadAlertsLogSavesTheUnitsAlertLines()
         Dim expectedAndSaved = Download(form.DownloadLog_Button, "CALROTO_ALERTS_LOG")
         Assert.That(expectedAndSaved(1), [Is].EqualTo(expectedAndSaved(0)))
+    End Sub
+
+    <Test>
+    Public Sub DownloadToUnwritablePathShowsFileErrorAndKeepsPolling()
+        Connect()
+
+        Dim titles = Press(form.Download_Button, FileName("/proc/" & Unique("log") & ".txt"), AddressOf Ok)
+
+        Assert.That(titles.Last(), [Is].EqualTo("File Error!"))
+        Dim shown = form.Unit_time.Text
+        Assert.That(Pump(3, Function() form.Unit_time.Text <> shown), [Is].True, "the unit clock is no longer polled")
+        Assert.That(form.Connect_Button.Text, [Is].EqualTo("Disconnect"))
     End Sub
 
     <Test>
