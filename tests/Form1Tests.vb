@@ -1,4 +1,3 @@
-Imports BraveVik
 
 ' The jobs of Form1 that need no CalroTo unit.
 Public Class Form1Tests
