@@ -1,4 +1,3 @@
-
 ' The jobs of Form1 that need no CalroTo unit.
 Public Class Form1Tests
     Private form As Form1
