@@ -122,38 +122,33 @@ Public Class UnitTests
         Assert.That(unit.Select(Function(box) box.Text), [Is].EqualTo(boxes.Select(Function(box) box.Text)))
     End Sub
 
-    <Test>
-    Public Sub UpdateMailBookSendsAllFifteenEntries()
+    ' Fills every slot of a book through its number box, sends the book and checks each slot of
+    ' the unit's book.
+    Private Sub SendBook(slots As Integer, number As NumericUpDown, entry As TextBox, button As Button,
+                         unitNumber As NumericUpDown, unitEntry As TextBox)
         Connect()
-        Dim entries = Enumerable.Range(1, 15).Select(Function(i) Unique("m" & i & "@")).ToList()
-        For i = 1 To 15
-            form.NumericUpDown1.Value = i
-            form.MailBook.Text = entries(i - 1)
+        Dim entries = Enumerable.Range(1, slots).Select(Function(i) Unique("entry" & i & "-")).ToList()
+        For i = 1 To slots
+            number.Value = i
+            entry.Text = entries(i - 1)
         Next
 
-        Assert.That(Press(form.emailBook_button), [Is].Empty)
+        Assert.That(Press(button), [Is].Empty)
 
-        For i = 1 To 15
-            form.NumericUpDown3.Value = i
-            Assert.That(form.UnitMailBook.Text, [Is].EqualTo(entries(i - 1)))
+        For i = 1 To slots
+            unitNumber.Value = i
+            Assert.That(unitEntry.Text, [Is].EqualTo(entries(i - 1)))
         Next
     End Sub
 
     <Test>
+    Public Sub UpdateMailBookSendsAllFifteenEntries()
+        SendBook(15, form.NumericUpDown1, form.MailBook, form.emailBook_button, form.NumericUpDown3, form.UnitMailBook)
+    End Sub
+
+    <Test>
     Public Sub UpdateSmsBookSendsAllFiftyEntries()
-        Connect()
-        Dim entries = Enumerable.Range(1, 50).Select(Function(i) Unique("+44" & i & "-")).ToList()
-        For i = 1 To 50
-            form.NumericUpDown2.Value = i
-            form.PhoneBook.Text = entries(i - 1)
-        Next
-
-        Assert.That(Press(form.SMSBook_button), [Is].Empty)
-
-        For i = 1 To 50
-            form.NumericUpDown4.Value = i
-            Assert.That(form.UnitPhoneBook.Text, [Is].EqualTo(entries(i - 1)))
-        Next
+        SendBook(50, form.NumericUpDown2, form.PhoneBook, form.SMSBook_button, form.NumericUpDown4, form.UnitPhoneBook)
     End Sub
 
     ' Writes lines into the stand-in's log file, downloads it with the button and returns both.
