@@ -151,8 +151,9 @@ Public Class UnitTests
         SendBook(50, form.NumericUpDown2, form.PhoneBook, form.SMSBook_button, form.NumericUpDown4, form.UnitPhoneBook)
     End Sub
 
-    ' Writes lines into the stand-in's log file, downloads it with the button and returns both.
-    Private Function Download(button As Button, logVariable As String) As String()
+    ' Writes lines into the stand-in's log file, downloads it with the button and checks that the
+    ' saved file holds exactly those lines.
+    Private Sub Download(button As Button, logVariable As String)
         Dim lines = {Unique("12:00 sensor "), Unique("12:05 sensor "), Unique("12:10 sensor ")}
         IO.File.WriteAllLines(Environment.GetEnvironmentVariable(logVariable), lines)
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Unique("log") & ".txt")
@@ -160,21 +161,18 @@ Public Class UnitTests
 
         Assert.That(Press(button, FileName(path)).Count, [Is].EqualTo(1))
 
-        Dim saved = IO.File.ReadAllText(path)
+        Assert.That(IO.File.ReadAllText(path), [Is].EqualTo(String.Concat(lines.Select(Function(line) line & vbLf))))
         IO.File.Delete(path)
-        Return {String.Concat(lines.Select(Function(line) line & vbLf)), saved}
-    End Function
+    End Sub
 
     <Test>
     Public Sub DownloadDataLogSavesTheUnitsLogLines()
-        Dim expectedAndSaved = Download(form.Download_Button, "CALROTO_DATA_LOG")
-        Assert.That(expectedAndSaved(1), [Is].EqualTo(expectedAndSaved(0)))
+        Download(form.Download_Button, "CALROTO_DATA_LOG")
     End Sub
 
     <Test>
     Public Sub DownloadAlertsLogSavesTheUnitsAlertLines()
-        Dim expectedAndSaved = Download(form.DownloadLog_Button, "CALROTO_ALERTS_LOG")
-        Assert.That(expectedAndSaved(1), [Is].EqualTo(expectedAndSaved(0)))
+        Download(form.DownloadLog_Button, "CALROTO_ALERTS_LOG")
     End Sub
 
     <Test>
