@@ -813,6 +813,7 @@ WARNING_MESSAGE:
         Next
 
         FileClose(1)
+        If Err.Number <> 0 Then GoTo WARNING_MESSAGE                                ' A failed write or close leaves the file incomplete
         busy = 0
 
         Exit Sub
@@ -885,22 +886,22 @@ WARNING_MESSAGE:
         '
         ' File to boxes and arrays
         '
-        Input(1, Setup_Source_Mail.Text)                                          ' Input line of setup_source_mail from the file
-        Input(1, Setup_Server.Text)                                               ' Input line of Setup_Server from the file
-        Input(1, Setup_Port.Text)                                                 ' Input line of Setup_Port from the file
-        Input(1, Setup_Name.Text)                                                 ' Input line of Setup_Name from the file
-        Input(1, Setup_Password.Text)                                             ' Input line of Setup_Password from the file
+        Setup_Source_Mail.Text = LineInput(1)                                     ' Input line of setup_source_mail from the file
+        Setup_Server.Text = LineInput(1)                                          ' Input line of Setup_Server from the file
+        Setup_Port.Text = LineInput(1)                                            ' Input line of Setup_Port from the file
+        Setup_Name.Text = LineInput(1)                                            ' Input line of Setup_Name from the file
+        Setup_Password.Text = LineInput(1)                                        ' Input line of Setup_Password from the file
 
-        Input(1, Access_Point_name.Text)
-        Input(1, setup_point_name.Text)
-        Input(1, setup_point_password.Text)
+        Access_Point_name.Text = LineInput(1)
+        setup_point_name.Text = LineInput(1)
+        setup_point_password.Text = LineInput(1)
 
         For XX = 1 To 15 Step 1
-            Input(1, NewMail(XX))                                                   ' Input line of NewMail(.) from the file
+            NewMail(XX) = LineInput(1)                                              ' Input line of NewMail(.) from the file
         Next
 
         For XX = 1 To 50 Step 1
-            Input(1, NewPhone(XX))                                                  ' Input line of NewPhone(.) from the file
+            NewPhone(XX) = LineInput(1)                                             ' Input line of NewPhone(.) from the file
         Next
 
         FileClose(1)
@@ -1299,8 +1300,8 @@ DATA_VALID:
 
         resp = SerialPort1.ReadLine()                                       ' Obtain next line of data
         ' A line starting with Chr(2) and "L" again marks the end of the data and is not written.
-        ' An empty line raises an error on resp(0) and ends the download through WARNING_MESSAGE.
-        If AscW(resp(0)) = 2 And resp(1) = "L" Then GoTo DATA_COMPLETE      ' End of data
+        ' A blank or one-character line is data and is written like any other.
+        If Len(resp) > 1 AndAlso AscW(resp(0)) = 2 AndAlso resp(1) = "L" Then GoTo DATA_COMPLETE  ' End of data
         ' ReadLine strips the line end, so LF is put back, and the file gets LF-only line ends.
         Print(1, resp + vbLf)                                               ' Print line of data to the file
         '-----------------------------------------------------------------------------------------------
@@ -1402,7 +1403,7 @@ DATA_VALID:
         resp = SerialPort1.ReadLine()                                ' Obtain next line of data
 
         ' A second line starting with Chr(2) and "K" ends the log and is not written to the file.
-        If AscW(resp(0)) = 2 And resp(1) = "K" Then GoTo DATA_COMPLETE     ' End of data
+        If Len(resp) > 1 AndAlso AscW(resp(0)) = 2 AndAlso resp(1) = "K" Then GoTo DATA_COMPLETE  ' End of data
         Print(1, resp + vbLf)                                        ' Print line of data to the file
         '-----------------------------------------------------------------------------------------------
         GoTo DATA_VALID

@@ -41,7 +41,7 @@ Public Class Form1Tests
         Dim boxes = {form.Setup_Source_Mail, form.Setup_Server, form.Setup_Port, form.Setup_Name,
                      form.Setup_Password, form.Access_Point_name, form.setup_point_name, form.setup_point_password}
         For i = 0 To boxes.Length - 1
-            boxes(i).Text = "setting " & i
+            boxes(i).Text = "setting, " & i
         Next
         For i = 1 To 15
             form.NumericUpDown1.Value = i
@@ -60,7 +60,7 @@ Public Class Form1Tests
         Dim otherBoxes = {other.Setup_Source_Mail, other.Setup_Server, other.Setup_Port, other.Setup_Name,
                           other.Setup_Password, other.Access_Point_name, other.setup_point_name, other.setup_point_password}
         For i = 0 To boxes.Length - 1
-            Assert.That(otherBoxes(i).Text, [Is].EqualTo("setting " & i))
+            Assert.That(otherBoxes(i).Text, [Is].EqualTo("setting, " & i))
         Next
         For i = 1 To 15
             other.NumericUpDown1.Value = i
