@@ -561,7 +561,7 @@ WARNING_MESSAGE:
 
     End Sub
 
-    Private Sub Disconnect_Button_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
 
