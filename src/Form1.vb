@@ -547,7 +547,7 @@ WARNING_MESSAGE:
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged
         ' Value has already changed when this runs. Setting MailBook.Text therefore fires
-        ' PhoneBox_TextChanged, which writes the same text back into the slot just selected and
+        ' MailBook_TextChanged, which writes the same text back into the slot just selected and
         ' leaves it unchanged.
         MailBook.Text = NewMail(NumericUpDown1.Value)
         MailBook.Focus()
@@ -565,7 +565,7 @@ WARNING_MESSAGE:
 
     End Sub
 
-    Private Sub PhoneBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MailBook.TextChanged
+    Private Sub MailBook_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MailBook.TextChanged
         ' Every keystroke in MailBook is stored straight into NewMail at the current index. There
         ' is no separate commit step.
         NewMail(NumericUpDown1.Value) = MailBook.Text
