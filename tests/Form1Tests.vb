@@ -1,4 +1,4 @@
-' The jobs of Form1 that need no CalroTo unit.
+' Tests of what Form1 does without a CalroTo unit.
 Public Class Form1Tests
     Private form As Form1
 

@@ -1,4 +1,4 @@
-' The jobs of Form1 that talk to the CalroTo unit, run against its stand-in through stubs/with-unit
+' Tests of what Form1 does with the CalroTo unit, run against its stand-in through stubs/with-unit
 ' (./check sets that up and names the stand-in's log and unplugged files in the environment).
 Public Class UnitTests
     Private form As Form1
